@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Drives the main form as the program shows it, in a temporary current directory that holds its
-''' INI file.
+''' INI file. The board's stand-in keeps its relays for the whole run, so each test leaves them off.
 ''' </summary>
 Public Class MainFormTests
     Implements IDisposable
@@ -92,6 +92,89 @@ Public Class MainFormTests
         Assert.Equal("FF", Ctl("txtId").Text)
         Assert.Equal("9600", Ctl("cboSpeed").Text)
         Assert.True(Checked("rdoBits8", "rdoParityNone", "rdoStop1"))
+    End Sub
+
+    <Fact>
+    Public Sub OpenShowsTheRelaysAndTheDeviceAndSavesTheSettings()
+        ShowForm()
+
+        Assert.Equal({"デバイス情報:ユニット番号:[01]" & vbCrLf & "Ver.1.00 (stand-in)"}, Click("btnOpenClose"))
+        Assert.Equal("Close", Ctl("btnOpenClose").Text)
+        Assert.False(Ctl("grpDevice").Enabled OrElse Ctl("grpSetting").Enabled)
+        Assert.True(Ctl("btnCh1").Enabled AndAlso Ctl("btnCh8").Enabled)
+        Assert.Equal("○○○○○○○○", Channels())
+        Assert.Equal({"[DEVICE]", "COM=COM1", "ID=255", "[SETTING]", "BAUDRATE=9600", "BYTE_SIZE=8", "PARITY=0", "STOP_BIT=0"}, File.ReadAllLines(INI_FILE))
+    End Sub
+
+    <Fact>
+    Public Sub ChannelButtonsToggleTheirRelays()
+        ShowForm()
+        Click("btnOpenClose")
+
+        Click("btnCh2")
+        Click("btnCh3")
+        Assert.Equal(6S, Field("_output"))
+        Assert.Equal("○●●○○○○○", Channels())
+        Click("btnCh2")
+        Assert.Equal(4S, Field("_output"))
+        Click("btnCh3")
+        Assert.Equal("○○○○○○○○", Channels())
+    End Sub
+
+    <Fact>
+    Public Sub LineSettingsReachTheBoardAndTheIniFile()
+        ShowForm()
+        Click("rdoBits7")
+        Click("rdoParityEven")
+        Click("rdoStop2")
+
+        Click("btnOpenClose")
+
+        Assert.Equal("Close", Ctl("btnOpenClose").Text)
+        Assert.True(Checked("rdoBits7", "rdoParityEven", "rdoStop2"))
+        Assert.Equal({"BYTE_SIZE=7", "PARITY=2", "STOP_BIT=2"}, File.ReadAllLines(INI_FILE).Skip(5))
+    End Sub
+
+    <Fact>
+    Public Sub CloseUnlocksTheSettingsAndClosingTheWindowClosesThePort()
+        ShowForm()
+        Click("btnOpenClose")
+        Click("btnOpenClose")
+
+        Assert.Equal("Open", Ctl("btnOpenClose").Text)
+        Assert.False(Ctl("btnCh1").Enabled OrElse Ctl("btnCh8").Enabled)
+        Assert.True(Ctl("grpDevice").Enabled AndAlso Ctl("grpSetting").Enabled)
+
+        Click("btnOpenClose")
+        _form.Close()
+        ShowForm()
+        Assert.Single(Click("btnOpenClose"))
+        Assert.Equal("Close", Ctl("btnOpenClose").Text)
+    End Sub
+
+    <Fact>
+    Public Sub AnIdThatIsNotHexShowsAnInputErrorAndOpensNothing()
+        ShowForm()
+        For Each id In {"G1", ""}
+            Ctl("txtId").Text = id
+            Assert.Equal({"入力エラー:IDの値が不正です。" & vbCrLf & "00～FF"}, Click("btnOpenClose"))
+            Assert.Equal("Open", Ctl("btnOpenClose").Text)
+            Assert.False(File.Exists(INI_FILE))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub FailingDriverCallsShowTheirNameAndMessage()
+        File.WriteAllText(INI_FILE, "[DEVICE]" & vbCrLf & "COM=COM2" & vbCrLf)
+        ShowForm()
+        Assert.Equal({"Dll call error:SS232CRLSW_open" & vbCrLf & "オープンエラー"}, Click("btnOpenClose"))
+        Assert.Equal("Open", Ctl("btnOpenClose").Text)
+
+        DirectCast(Ctl("cboCom"), ComboBox).SelectedItem = "COM1"
+        Ctl("txtId").Text = "05"
+        Dim boxes = Click("btnOpenClose")
+        Assert.Equal("Dll call error:SS232CRLSW_read_output_data" & vbCrLf & "タイムアウトエラー", boxes(0))
+        Assert.Equal("Dll call error:SS232CRLSW_get_version_number" & vbCrLf & "タイムアウトエラー", boxes(1))
     End Sub
 
 End Class
