@@ -175,6 +175,7 @@ Public Class MainFormTests
         Dim boxes = Click("btnOpenClose")
         Assert.Equal("Dll call error:SS232CRLSW_read_output_data" & vbCrLf & "タイムアウトエラー", boxes(0))
         Assert.Equal("Dll call error:SS232CRLSW_get_version_number" & vbCrLf & "タイムアウトエラー", boxes(1))
+        Assert.Equal({"[DEVICE]", "COM=COM1", "ID=5"}, File.ReadAllLines(INI_FILE).Take(3))
     End Sub
 
 End Class
