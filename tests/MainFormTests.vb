@@ -22,11 +22,10 @@ Public Class MainFormTests
         Directory.Delete(_dir, True)
     End Sub
 
-    Private Function ShowForm() As SS_232C_RLSW.main
+    Private Sub ShowForm()
         _form = New SS_232C_RLSW.main()
         _form.Show()
-        Return _form
-    End Function
+    End Sub
 
     ''' <summary>A private field of the form, such as a control.</summary>
     Private Function Field(ByVal name As String) As Object
