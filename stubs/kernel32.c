@@ -110,8 +110,8 @@ int GetPrivateProfileStringA(const char *section, const char *key, const char *d
     return count;
 }
 
-/* Declared As Long (64 bits) in IniFile.vb; nonzero when the file was written. */
-long WritePrivateProfileStringA(const char *section, const char *key, const char *value, const char *file)
+/* A 32-bit BOOL, as in Windows: nonzero when the file was written. */
+int WritePrivateProfileStringA(const char *section, const char *key, const char *value, const char *file)
 {
     const char *section_end, *line, *line_end, *old, *old_end;
     char *text = read_all(file);

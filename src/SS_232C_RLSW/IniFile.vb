@@ -4,7 +4,7 @@ Module IniFile
     ''' <summary>
     ''' The ANSI entry point is used, so text outside the system code page is lost.
     ''' </summary>
-    Public Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Long
+    Public Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
     ''' <summary>
     ''' Returns the number of characters copied, not counting the closing null.
     ''' </summary>
