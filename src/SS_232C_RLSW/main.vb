@@ -88,7 +88,7 @@ Public Class main
                 iRet = SS232CRLSW.SS232CRLSW_open(_com, _baudrate, _byte_size, _parity, _stop_bit)
                 ' 0 means success and negative codes are errors. The INI file is written only
                 ' after a successful open.
-                If (0 <> iRet) Then
+                If (RET_OK <> iRet) Then
                     ' dll エラー
                     vfnDllError("SS232CRLSW_open", iRet)
                 Else
@@ -146,7 +146,7 @@ Public Class main
         iRet = SS232CRLSW.SS232CRLSW_output_data(_id, signal)
         ' After a successful write the state is read back from the board, so _output follows the
         ' device rather than the value that was sent.
-        If (0 = iRet) Then
+        If (RET_OK = iRet) Then
             ' 正常終了なら
             vfnReadOutput()
         Else
@@ -237,7 +237,7 @@ Public Class main
 
         ' ユニット番号
         iRet = SS232CRLSW.SS232CRLSW_unit_number(uiUnitNumber)
-        If (0 <> iRet) Then
+        If (RET_OK <> iRet) Then
             ' dll エラー
             vfnDllError("SS232CRLSW_unit_number", iRet)
             Exit Sub
@@ -309,7 +309,7 @@ Public Class main
         iRet = SS232CRLSW.SS232CRLSW_read_output_data(_id, iRead)
 
         ' On failure _output keeps its earlier value, so later toggles use that old state.
-        If (0 = iRet) Then
+        If (RET_OK = iRet) Then
             ' 読み込み時の出力状態が正常なら
             _output = iRead
 
@@ -477,27 +477,27 @@ Public Class main
 
         ' Codes not listed here show the function name with an empty message line.
         Select Case code
-            Case -1
+            Case RET_ERR_OPEN
                 str = "オープンエラー"
-            Case -2
+            Case RET_ERR_SEND
                 str = "送信エラー"
-            Case -3
+            Case RET_ERR_READ
                 str = "受信エラー"
-            Case -4
+            Case RET_ERR_SET_COM_STATE
                 str = "通信設定エラー"
-            Case -5
+            Case RET_ERR_TIMEOUT
                 str = "タイムアウトエラー"
-            Case -6
+            Case RET_ERR_NO_DELIMITER
                 str = "デリミタ受信なしエラー"
-            Case -10
+            Case RET_ERR_BAUDRATE
                 str = "通信速度設定エラー"
-            Case -11
+            Case RET_ERR_BYTE_SIZE
                 str = "バイト長設定エラー"
-            Case -12
+            Case RET_ERR_PARITY
                 str = "パリティ設定エラー"
-            Case -13
+            Case RET_ERR_STOP_BITS
                 str = "ストップビット設定エラー"
-            Case -14
+            Case RET_ERR_RCV_FORMAT
                 str = "応答フォーマットエラー"
             Case Else
                 str = ""
