@@ -233,7 +233,7 @@ Public Class main
 
         Dim uiUnitNumber As Byte = 0
         Dim iRet As Integer
-        Dim sbVersion As Object = New System.Text.StringBuilder(0)
+        Dim sbVersion As StringBuilder = New StringBuilder(0)
 
         ' ユニット番号
         iRet = SS232CRLSW.SS232CRLSW_unit_number(uiUnitNumber)
