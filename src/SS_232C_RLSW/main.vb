@@ -15,11 +15,11 @@ Public Class main
     Private Const DEFAULT_ID As Integer = &HFF
     Private Const DEFAULT_BAUDRATE As Integer = 9600
     Private Const DEFAULT_BYTE_SIZE As Integer = 8
-    Private Const DEFAULT_PARITY As Byte = 0
+    Private Const DEFAULT_PARITY As Byte = Parity.None
     ''' <summary>
     ''' Stop bit code 0 means one stop bit and 2 means two. 1 is not a valid code here.
     ''' </summary>
-    Private Const DEFAULT_STOPBIT As Byte = 0
+    Private Const DEFAULT_STOPBIT As Byte = StopBit.Bit1
 
     '''' フィールド
     Private _isConnect As Boolean = False ' 接続状態
@@ -184,7 +184,7 @@ Public Class main
         rdoParityNone.Checked = True
         rdoParityOdd.Checked = False
         rdoParityEven.Checked = False
-        _parity = 0
+        _parity = Parity.None
     End Sub
 
     ''' <summary>
@@ -194,7 +194,7 @@ Public Class main
         rdoParityNone.Checked = False
         rdoParityOdd.Checked = True
         rdoParityEven.Checked = False
-        _parity = 1
+        _parity = Parity.Odd
 
     End Sub
 
@@ -205,7 +205,7 @@ Public Class main
         rdoParityNone.Checked = False
         rdoParityOdd.Checked = False
         rdoParityEven.Checked = True
-        _parity = 2
+        _parity = Parity.Even
     End Sub
 
     ''' <summary>
@@ -214,7 +214,7 @@ Public Class main
     Private Sub rdoStop1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoStop1.Click
         rdoStop1.Checked = True
         rdoStop2.Checked = False
-        _stop_bit = 0
+        _stop_bit = StopBit.Bit1
     End Sub
 
     ''' <summary>
@@ -223,7 +223,7 @@ Public Class main
     Private Sub rdoStop2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoStop2.Click
         rdoStop1.Checked = False
         rdoStop2.Checked = True
-        _stop_bit = 2
+        _stop_bit = StopBit.Bit2
     End Sub
 
     ''' <summary>
@@ -405,15 +405,15 @@ Public Class main
 
         ' Parity codes: 0 is None, 1 is Odd and 2 is Even. Other values fall back to the default.
         Select Case (_parity)
-            Case 0
+            Case Parity.None
                 rdoParityNone.Checked = True
                 rdoParityOdd.Checked = False
                 rdoParityEven.Checked = False
-            Case 1
+            Case Parity.Odd
                 rdoParityNone.Checked = False
                 rdoParityOdd.Checked = True
                 rdoParityEven.Checked = False
-            Case 2
+            Case Parity.Even
                 rdoParityNone.Checked = False
                 rdoParityOdd.Checked = False
                 rdoParityEven.Checked = True
@@ -424,10 +424,10 @@ Public Class main
         ' Only 0 (one stop bit) and 2 (two stop bits) are accepted. Other values fall back to the
         ' default.
         Select Case (_stop_bit)
-            Case 0
+            Case StopBit.Bit1
                 rdoStop1.Checked = True
                 rdoStop2.Checked = False
-            Case 2
+            Case StopBit.Bit2
                 rdoStop1.Checked = False
                 rdoStop2.Checked = True
             Case Else
