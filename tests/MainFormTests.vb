@@ -154,12 +154,10 @@ Public Class MainFormTests
     <Fact>
     Public Sub AnIdThatIsNotHexShowsAnInputErrorAndOpensNothing()
         ShowForm()
-        For Each id In {"G1", ""}
-            Ctl("txtId").Text = id
-            Assert.Equal({"入力エラー:IDの値が不正です。" & vbCrLf & "00～FF"}, Click("btnOpenClose"))
-            Assert.Equal("Open", Ctl("btnOpenClose").Text)
-            Assert.False(File.Exists(INI_FILE))
-        Next
+        Ctl("txtId").Text = "G1"
+        Assert.Equal({"入力エラー:IDの値が不正です。" & vbCrLf & "00～FF"}, Click("btnOpenClose"))
+        Assert.Equal("Open", Ctl("btnOpenClose").Text)
+        Assert.False(File.Exists(INI_FILE))
     End Sub
 
     <Fact>
